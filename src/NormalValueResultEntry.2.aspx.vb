@@ -575,4 +575,11 @@ Partial Class LabResult_NormalValueResultEntry
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The text as it may stand in HTML: markup characters are encoded.
+    ''' </summary>
+    Private Shared Function sanitizedStringForHTML(ByVal value As String) As String
+        Return HttpUtility.HtmlEncode(value)
+    End Function
+
 End Class

@@ -11,7 +11,6 @@ Imports System.IO
 Imports System.IO.Directory
 Imports System.Web.HttpContext
 Imports System.Net.NetworkInformation.NetworkInterface
-Imports System.Web.HttpVerb
 Imports System.Data
 Imports System.Data.SqlClient
 Imports Cylaza.Mediware.CAS.Domain
@@ -207,7 +206,7 @@ Partial Class LabResult_NormalValueResultEntry
     ''' A shared page method has no page instance, so session and request come from
     ''' HttpContext.Current. The return value is an HTML list fragment for the suggestion box.
     ''' </summary>
-    <WebMethod()> _
+    <WebMethod(EnableSession:=True)> _
     Public Shared Function LoadAjax(ByVal paramData As System.Collections.Generic.Dictionary(Of String, String)) As String
         Dim objLab As New LabResultBLL
         Dim dt As New DataTable

@@ -2,8 +2,8 @@ Imports System.Web
 Imports System.Web.Services
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
-Imports Cylaza.Sysatro.CAS.Domain
-Imports Cylaza.Sysatro.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
 Imports System.Collections.Generic
 Imports System.Web.Script.Serialization
 Partial Public Class LabResult_NormalValueResultEntry

@@ -18,18 +18,6 @@ Namespace ASP
 Partial Public Class labresult_normalvalueresultentry_aspx
     Inherits LabResult_NormalValueResultEntry
 
-    Protected WithEvents btnViewpreResult As HtmlInputButton
-    Protected WithEvents btnSave As HtmlInputButton
-    Protected WithEvents BtnTempSaveButton As HtmlInputButton
-    Protected WithEvents btnPrint As HtmlInputButton
-    Protected WithEvents btnclose As HtmlInputButton
-    Protected WithEvents btnInterPretationClose As ImageButton
-    Protected WithEvents btnInterpretationadd As HtmlInputButton
-    Protected WithEvents DivInterpretation As HtmlGenericControl
-    Protected WithEvents btnClosegroupinterpretation As ImageButton
-    Protected WithEvents btnGropupInterPretationAdd As HtmlInputButton
-    Protected WithEvents DivGroupInterpretation As HtmlGenericControl
-
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtnViewpreResult() As HtmlInputButton
         Dim builtControl As HtmlInputButton
