@@ -77,7 +77,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "left join equipment on equipment.eq_code = testresult.eq_code " &
                 "where testresult.bmc_slno = @p0 and testresult.lb_code = @p1 and testresult.ho_code = @p2 and (@p3 = '' or testresult.pd_code = @p3) and (@p4 = '' or testresult.bmc_cnt = @p4) "
             If pgCodes.Trim.Length > 0 Then sql &= " and procedure.pg_code in (" & pgCodes & ") "
-            sql &= strWhere & " order by testresult.bmc_cnt, testresult.pd_code, testresult.tsc_slno"
+            sql &= strWhere & " order by testresult.bmc_cnt, testresult.tsc_slno"
             Return DataAccess.Query(sql, bmcSlno, lbCode, hoCode, If(pdCode, ""), If(bmcCnt, ""))
         End Function
 
@@ -192,13 +192,13 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Function GetResultVerification(ByVal ptNo As String, ByVal lbCode As String, ByVal strWhere As String, ByVal hoCode As String, ByVal bmcSlno As String, ByVal pdCode As String,
                                               ByVal verifiedOnly As Boolean, ByVal printedOnly As Boolean, ByVal outsideOnly As Boolean, ByVal fromDate As String) As DataTable
             Return DataAccess.Query("select " & PrintColumns & "where testresult.lb_code = @p0 and testresult.ho_code = @p1 and testresult.bmc_slno = @p2 " & strWhere &
-                                    " order by testresult.bmc_cnt, testresult.pd_code, testresult.tsc_slno", lbCode, hoCode, bmcSlno)
+                                    " order by testresult.bmc_cnt, testresult.tsc_slno", lbCode, hoCode, bmcSlno)
         End Function
 
         ''' <summary>The bill's entered results, for the preview before verification.</summary>
         Public Function GetSelectedResultForTempPrint(ByVal bmcSlno As String) As DataTable
             Return DataAccess.Query("select " & PrintColumns.Replace("""tsc_resulthide""", """tsc_resulthideParam""") &
-                                    "where testresult.bmc_slno = @p0 and testresult.tsc_entered in ('Y', 'J') order by testresult.bmc_cnt, testresult.pd_code, testresult.tsc_slno", bmcSlno)
+                                    "where testresult.bmc_slno = @p0 and testresult.tsc_entered in ('Y', 'J') order by testresult.bmc_cnt, testresult.tsc_slno", bmcSlno)
         End Function
 
         ''' <summary>
