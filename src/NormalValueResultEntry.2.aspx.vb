@@ -21,7 +21,7 @@ Partial Class LabResult_NormalValueResultEntry
             Dim labParasetting As New LABParameterSettingDTO
             labParasetting = _labBLL.GetLabParameter(Session("HoCode"), Session("OutletCode"))
             Dim rightcount As Integer = 0
-            rightcount = ViewState("Rights").select("CMENU_UNIQUEID='ALLOW_LABTECH_CHANGE'").Count
+            rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_LABTECH_CHANGE'").Count
 
             If rightcount > 0 Then
                 cmblabTechnician.Enabled = True
@@ -31,7 +31,7 @@ Partial Class LabResult_NormalValueResultEntry
 
 
             rightcount = 0
-            rightcount = ViewState("Rights").select("CMENU_UNIQUEID='PROVI_RESULTMARK_INENTRY'").Count
+            rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='PROVI_RESULTMARK_INENTRY'").Count
 
             If rightcount > 0 Then
                 DivProResult.Visible = True
@@ -40,7 +40,7 @@ Partial Class LabResult_NormalValueResultEntry
             End If
 
             rightcount = 0
-            rightcount = ViewState("Rights").select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count
+            rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count
 
             If rightcount > 0 Then
                 btnPreValue.Visible = True
@@ -65,7 +65,7 @@ Partial Class LabResult_NormalValueResultEntry
 
                 End If
             End If
-            rightcount = ViewState("Rights").select("CMENU_UNIQUEID='DEFAULTMETHOD_NORMALVALUE'").Count
+            rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='DEFAULTMETHOD_NORMALVALUE'").Count
             If rightcount > 0 Then
                 chkDefaultMethod.Visible = True
             Else
@@ -122,7 +122,7 @@ Partial Class LabResult_NormalValueResultEntry
             End If
 
             rightcount = 0
-            rightcount = ViewState("Rights").select("CMENU_UNIQUEID='ALLOW_INTERPRETATION_EDIT'").Count
+            rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_INTERPRETATION_EDIT'").Count
             If rightcount > 0 And DirectCast(rows.FindControl("hidInterPretation"), HtmlInputHidden).Value.Trim = "Y" Then
                 _genFn.RunScript(Me, "$('#ancInter').show();")
                 ancInter.Visible = True

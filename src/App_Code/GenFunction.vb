@@ -11,14 +11,13 @@ Public Class GenFunction
 
     ''' <summary>
     ''' Registers a script that the browser runs when this response arrives, after a full or a
-    ''' partial (UpdatePanel) postback alike. Scripts run in the order they are registered; with
-    ''' onReady they wait until the page's elements are loaded.
+    ''' partial (UpdatePanel) postback alike, in the order the scripts are registered. The flag that
+    ''' some callers pass changes neither.
     ''' </summary>
-    Public Sub RunScript(ByVal page As Page, ByVal script As String, Optional ByVal onReady As Boolean = False)
+    Public Sub RunScript(ByVal page As Page, ByVal script As String, Optional ByVal flag As Boolean = False)
         Dim items As IDictionary = HttpContext.Current.Items
         Dim count As Integer = CInt(If(items("GenFunction.RunScript"), 0)) + 1
         items("GenFunction.RunScript") = count
-        If onReady Then script = "$(function(){" & script & "});"
         ScriptManager.RegisterStartupScript(page, page.GetType(), "RunScript" & count, script, True)
     End Sub
 
