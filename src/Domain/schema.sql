@@ -33,8 +33,8 @@ create table testresult (ho_code varchar(10) not null, lb_code varchar(10) not n
     bmc_cnt varchar(5) not null, pd_code varchar(10) not null, tsc_main_pdcodesub varchar(10), tsc_pdcodesub varchar(10) not null,
     tsc_slno integer not null default 0, smc_slno varchar(20), bmd_coll timestamp, tsc_worklistno varchar(20),
     pdc_testreptype char(1) not null default 'N', tsc_normtype char(1) not null default 'N',
-    tsn_result numeric(14,3), tsc_result varchar(25), tsc_units varchar(20), tsn_from_norm numeric(14,3), tsn_to_norm numeric(14,3),
-    tsc_normal varchar(100), panic_from numeric(14,3), panic_to numeric(14,3), tsc_resultsymbol varchar(5), lt_code varchar(10),
+    tsn_result numeric, tsc_result varchar(25), tsc_units varchar(20), tsn_from_norm numeric, tsn_to_norm numeric,
+    tsc_normal varchar(100), panic_from numeric, panic_to numeric, tsc_resultsymbol varchar(5), lt_code varchar(10),
     tsd_entdate timestamp, tm_code varchar(10), tsc_dfltmthd boolean not null default false, testremarks varchar(500),
     tsc_advice varchar(500), tsc_resulthide char(1) not null default 'N', tsc_checked char(1), tsc_chekuscode varchar(20),
     tsc_provresult_uscode varchar(20), tsc_prepuscode varchar(20), tsc_panic char(1) not null default 'N',
@@ -50,11 +50,11 @@ create table agecategory (ag_code varchar(10) primary key, agc_desc varchar(100)
     agn_fromdays integer not null, agn_todays integer not null);
 -- A test's ranges for an age band: tm_code null for the general range, else for that method.
 create table normalrange (pd_code varchar(10) not null, ag_code varchar(10) not null, tm_code varchar(10),
-    nrn_male_from numeric(14,3), nrn_male_to numeric(14,3), nrn_fema_from numeric(14,3), nrn_fema_to numeric(14,3),
-    nrc_male varchar(100), nrc_female varchar(100), panic_male_from numeric(14,3), panic_male_to numeric(14,3),
-    panic_female_from numeric(14,3), panic_female_to numeric(14,3));
+    nrn_male_from numeric, nrn_male_to numeric, nrn_fema_from numeric, nrn_fema_to numeric,
+    nrc_male varchar(100), nrc_female varchar(100), panic_male_from numeric, panic_male_to numeric,
+    panic_female_from numeric, panic_female_to numeric);
 -- A fixed-head test's answers, or an immunology test's ranges (nrc_val for a text answer, else the bounds),
 -- with their status: N normal, A abnormal, P panic.
 create table normalvaluelist (pd_code varchar(10) not null, nvl_slno integer not null default 0, nvl_desc varchar(100) not null,
     nrc_default char(1) not null default 'N', nrc_gender char(1) not null default 'G', nrc_val varchar(100),
-    nrn_val_from numeric(14,3), nrn_val_to numeric(14,3), nrc_abpanstatus char(1) not null default 'N');
+    nrn_val_from numeric, nrn_val_to numeric, nrc_abpanstatus char(1) not null default 'N');
