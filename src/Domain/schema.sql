@@ -17,7 +17,7 @@ create table labsymbol (lsc_symbol varchar(5) primary key);
 create table proceduregroup (pg_code varchar(10) primary key, pgc_desc varchar(100), pgc_module varchar(10) not null);
 create table usergroup (us_code varchar(20) not null, pg_code varchar(10) not null);
 create table procedure (pd_code varchar(10) primary key, pdc_desc varchar(200) not null, pg_code varchar(10),
-    pdc_unit varchar(20), pdc_viewinchecking char(1) not null default 'N', pdc_formula varchar(200),
+    pdc_unit varchar(20), pdc_viewinchecking varchar(1) not null default '', pdc_formula varchar(200),
     pdc_resultremark varchar(500), pdc_resultround char(1) not null default 'N', pdn_resultround integer not null default 0,
     pdc_interpretation char(1) not null default 'N', pdc_interpretation_multi char(1) not null default 'N',
     pdc_groupinterpretation char(1) not null default 'N', pdn_duration integer not null default 0);

@@ -57,8 +57,11 @@ Public Class Site
         End Using
     End Sub
 
+    ''' <summary>GETs the page; a redirect answers "Location: " and where it goes.</summary>
     Public Function Open() As String
-        Return client.GetStringAsync(Root & Url).Result
+        Dim response As HttpResponseMessage = client.GetAsync(Root & Url).Result
+        If CInt(response.StatusCode) = 302 Then Return "Location: " & response.Headers.Location.ToString()
+        Return response.Content.ReadAsStringAsync().Result
     End Function
 
     ''' <summary>Posts the form of page back with what a browser sends, and the changes given.</summary>
