@@ -9,14 +9,6 @@ Public Class JobTests
         site = New Site()
     End Sub
 
-    Private Shared Function Changes(ByVal ParamArray pairs() As String) As Dictionary(Of String, String)
-        Dim result As New Dictionary(Of String, String)
-        For i As Integer = 0 To pairs.Length - 1 Step 2
-            result(pairs(i)) = pairs(i + 1)
-        Next
-        Return result
-    End Function
-
     Private Shared Function RowValue(ByVal page As String, ByVal row As Integer, ByVal name As String) As String
         Return Site.Fields(page)("grdResult$ctl" & (row + 2).ToString("00") & "$" & name)
     End Function
@@ -56,7 +48,7 @@ Public Class JobTests
     <Fact>
     Public Sub ChangingTheMethodLoadsItsNormalRange()
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.PostBack(page, Changes("__EVENTTARGET", "cmbmethod", "cmbmethod", "M1"))
+        page = site.PostBack(page, Site.Changes("__EVENTTARGET", "cmbmethod", "cmbmethod", "M1"))
         Assert.Equal("72", Site.Text(page, "lblNormFrm"))
         Assert.Equal("112", Site.Text(page, "lblNormTo"))
         Assert.Equal("42", Site.Text(page, "lblPanicFrm"))
@@ -65,7 +57,7 @@ Public Class JobTests
     <Fact>
     Public Sub CheckPanicMarksAResultOutsideThePanicRange()
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.Click(page, "btnCheckPnic", changes:=Changes("txtresultEdit", "500"))
+        page = site.Click(page, "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "500"))
         Assert.Equal("Panic", Site.Text(page, "lblPanicStatus"))
         Assert.Equal("Abnormal", Site.Text(page, "lblNormalStatus"))
     End Sub
@@ -73,7 +65,7 @@ Public Class JobTests
     <Fact>
     Public Sub AddingAResultPutsItIntoTheGrid()
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
         Assert.Empty(Site.Messages(page))
         Assert.Equal("95.000", RowValue(page, 0, "txtResult"))
         Assert.Equal("T1", RowValue(page, 0, "hidLabTecCode"))
@@ -82,7 +74,7 @@ Public Class JobTests
     <Fact>
     Public Sub SavingWritesTheResults()
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
         page = site.Click(page, "BtnTempSaveButton")
         Assert.Contains("Info: Data saved successfully", Site.Messages(page))
         Dim row As DataRow = Site.Query("select tsn_result, tsc_entered, lt_code from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)
@@ -112,10 +104,10 @@ Public Class JobTests
         Dim page As String = site.PickRow(site.Open(), 0)
         page = site.Click(page, "btnInterpretation")
         Assert.Contains("name=""ckInterpretation""", page)
-        page = site.Click(page, "btnInterpretationadd", changes:=Changes("ckInterpretation", "Fasting sample"))
+        page = site.Click(page, "btnInterpretationadd", changes:=Site.Changes("ckInterpretation", "Fasting sample"))
         Assert.DoesNotContain("name=""ckInterpretation""", page)
         Assert.Matches("name=""grdResult\$ctl02\$hidItemInterpretationData""[^>]*text=""Fasting sample""|text=""Fasting sample""[^>]*name=""grdResult\$ctl02\$hidItemInterpretationData""", page)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
         page = site.Click(page, "BtnTempSaveButton")
         Assert.Equal("Fasting sample", Site.Query("select tsc_interepretation from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)(0))
     End Sub
@@ -126,9 +118,9 @@ Public Class JobTests
         Assert.Contains("id=""btnGroupInterPretation""", page)
         page = site.ClickImage(page, "btnGroupInterPretation")
         Assert.Contains("name=""ckGroupInterpretation""", page)
-        page = site.Click(page, "btnGropupInterPretationAdd", changes:=Changes("ckGroupInterpretation", "Liver panel normal"))
+        page = site.Click(page, "btnGropupInterPretationAdd", changes:=Site.Changes("ckGroupInterpretation", "Liver panel normal"))
         Assert.DoesNotContain("name=""ckGroupInterpretation""", page)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Changes("txtresultEdit", "30", "cmblabTechnician", "T1"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "30", "cmblabTechnician", "T1"))
         page = site.Click(page, "BtnTempSaveButton")
         Assert.Contains("Info: Data saved successfully", Site.Messages(page))
         Assert.Equal("Liver panel normal", Site.Query("select tsc_groupinterpretation from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'SGOT'").Rows(0)(0))
@@ -136,16 +128,16 @@ Public Class JobTests
 
     <Fact>
     Public Sub EquipmentSearchListsMatchesInRed()
-        Dim html As String = site.PageMethod("LoadAjax", Changes("Type", "Equipment", "sFilter", "fug", "Ctrl", "txtEq"))
+        Dim html As String = site.PageMethod("LoadAjax", Site.Changes("Type", "Equipment", "sFilter", "fug", "Ctrl", "txtEq"))
         Assert.Contains("Centri<span style='color:red'>fug</span>e", html)
         Assert.Contains("InsertEquipment(&#39;Centrifuge&#39;,&#39;E1&#39;,&#39;txtEq&#39;)", html)
-        Assert.Contains("No Data Found", site.PageMethod("LoadAjax", Changes("Type", "Equipment", "sFilter", "xyz", "Ctrl", "txtEq")))
+        Assert.Contains("No Data Found", site.PageMethod("LoadAjax", Site.Changes("Type", "Equipment", "sFilter", "xyz", "Ctrl", "txtEq")))
     End Sub
 
     <Fact>
     Public Sub ProcedureRemarksComeInProperCase()
         Site.Execute("update procedure set pdc_resultremark = 'FASTING SAMPLE ONLY' where pd_code = 'GLU'")
-        Dim answer As Dictionary(Of String, Object) = site.PageMethod("GetProcedureremarks", Changes("bmcslno", "B1", "ptid", "P1", "pdcode", "GLU"))
+        Dim answer As Dictionary(Of String, Object) = site.PageMethod("GetProcedureremarks", Site.Changes("bmcslno", "B1", "ptid", "P1", "pdcode", "GLU"))
         Assert.Equal("Glucose", answer("testname"))
         Assert.Equal("John Mathew", answer("PatientID"))
         Assert.Equal("Fasting Sample Only", answer("remarks"))
@@ -153,12 +145,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub AFixedHeadAnswerGivesItsPanicFlag()
-        Assert.Equal("P", site.PageMethod("LoadPanicNorm", Changes("pdcodes", "URC", "selectedVal", "Red")))
+        Assert.Equal("P", site.PageMethod("LoadPanicNorm", Site.Changes("pdcodes", "URC", "selectedVal", "Red")))
     End Sub
 
     <Fact>
     Public Sub AnImmunologyResultGivesTheStatusOfItsRange()
-        Dim answer As Dictionary(Of String, Object) = site.PageMethod("GetImmuRsltStatus", Changes("reslt", "50", "pdcodes", "CRP", "gtype", "M", "bmcslno", "B1", "bmccnt", "1"))
+        Dim answer As Dictionary(Of String, Object) = site.PageMethod("GetImmuRsltStatus", Site.Changes("reslt", "50", "pdcodes", "CRP", "gtype", "M", "bmcslno", "B1", "bmccnt", "1"))
         Assert.Equal("A", answer("PanicAbnorm"))
     End Sub
 End Class

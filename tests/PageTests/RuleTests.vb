@@ -7,38 +7,30 @@ Public Class RuleTests
         site = New Site()
     End Sub
 
-    Private Shared Function Changes(ByVal ParamArray pairs() As String) As Dictionary(Of String, String)
-        Dim result As New Dictionary(Of String, String)
-        For i As Integer = 0 To pairs.Length - 1 Step 2
-            result(pairs(i)) = pairs(i + 1)
-        Next
-        Return result
-    End Function
-
     Private Function AddResult(ByVal row As Integer, ByVal ParamArray pairs() As String) As String
-        Return site.Click(site.PickRow(site.Open(), row), "btnResultAdd", "Update Result[F2]", Changes(pairs))
+        Return site.Click(site.PickRow(site.Open(), row), "btnResultAdd", "Update Result[F2]", Site.Changes(pairs))
     End Function
 
     <Fact>
     Public Sub ANumericResultInsideItsRangesIsNormal()
-        Dim page As String = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Changes("txtresultEdit", "95"))
+        Dim page As String = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "95"))
         Assert.Equal("", Site.Text(page, "lblPanicStatus"))
         Assert.Equal("Normal", Site.Text(page, "lblNormalStatus"))
     End Sub
 
     <Fact>
     Public Sub ACharacterResultIsPanicOnlyWhenMarkedSo()
-        Dim page As String = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Changes("txtresultEdit", "Turbid", "chkCharacter", "on", "chkPanic", "on"))
+        Dim page As String = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "Turbid", "chkCharacter", "on", "chkPanic", "on"))
         Assert.Equal("Panic", Site.Text(page, "lblPanicStatus"))
-        page = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Changes("txtresultEdit", "Turbid", "chkCharacter", "on"))
+        page = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "Turbid", "chkCharacter", "on"))
         Assert.Equal("", Site.Text(page, "lblPanicStatus"))
     End Sub
 
     <Fact>
     Public Sub FixedHeadAnswersAndImmunologyResultsTakeTheirListedStatus()
-        Assert.Equal("N", site.PageMethod("LoadPanicNorm", Changes("pdcodes", "URC", "selectedVal", "Yellow")))
-        Assert.Equal("", site.PageMethod("LoadPanicNorm", Changes("pdcodes", "URC", "selectedVal", "Blue")))
-        Dim status = Function(result As String) site.PageMethod("GetImmuRsltStatus", Changes("reslt", result, "pdcodes", "CRP", "gtype", "x", "bmcslno", "B1", "bmccnt", "1"))("PanicAbnorm")
+        Assert.Equal("N", site.PageMethod("LoadPanicNorm", Site.Changes("pdcodes", "URC", "selectedVal", "Yellow")))
+        Assert.Equal("", site.PageMethod("LoadPanicNorm", Site.Changes("pdcodes", "URC", "selectedVal", "Blue")))
+        Dim status = Function(result As String) site.PageMethod("GetImmuRsltStatus", Site.Changes("reslt", result, "pdcodes", "CRP", "gtype", "x", "bmcslno", "B1", "bmccnt", "1"))("PanicAbnorm")
         Assert.Equal("P", status("150"))
         Assert.Equal("N", status("Weak"))
         Assert.Equal("N", status(""))
@@ -64,7 +56,7 @@ Public Class RuleTests
     Public Sub AResultNeedsALabTechnician()
         Dim page As String = AddResult(0, "txtresultEdit", "95", "cmblabTechnician", "0")
         Assert.Contains("Warning: Please select lab technician", Site.Messages(page))
-        page = site.Click(site.Open(), "BtnTempSaveButton", changes:=Changes("grdResult$ctl02$txtResult", "95"))
+        page = site.Click(site.Open(), "BtnTempSaveButton", changes:=Site.Changes("grdResult$ctl02$txtResult", "95"))
         Assert.Contains("Warning: Lab technician not selected !", Site.Messages(page))
         Assert.Equal("N", Site.Query("select tsc_entered from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)(0))
     End Sub
@@ -88,7 +80,7 @@ Public Class RuleTests
     <Fact>
     Public Sub WithoutASignedInSessionThePageSendsToSignIn()
         Dim stranger As New Site(signedIn:=False)
-        Assert.Contains("Session Expired", stranger.PageMethod("LoadAjax", Changes("Type", "Equipment", "sFilter", "fug", "Ctrl", "txtEq")))
+        Assert.Contains("Session Expired", stranger.PageMethod("LoadAjax", Site.Changes("Type", "Equipment", "sFilter", "fug", "Ctrl", "txtEq")))
         Dim answer As String = stranger.Open()
         Assert.Contains("/SignIn.ashx?ReturnUrl=", answer)
     End Sub

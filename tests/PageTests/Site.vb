@@ -57,6 +57,15 @@ Public Class Site
         End Using
     End Sub
 
+    ''' <summary>Form fields or page-method arguments from name, value pairs.</summary>
+    Public Shared Function Changes(ByVal ParamArray pairs() As String) As Dictionary(Of String, String)
+        Dim result As New Dictionary(Of String, String)
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            result(pairs(i)) = pairs(i + 1)
+        Next
+        Return result
+    End Function
+
     ''' <summary>GETs the page; a redirect answers "Location: " and where it goes.</summary>
     Public Function Open() As String
         Dim response As HttpResponseMessage = client.GetAsync(Root & Url).Result
