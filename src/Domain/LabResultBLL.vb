@@ -182,7 +182,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         Private Const PrintColumns As String = "testresult.bmc_slno as ""BMC_SLNO"", testresult.bmc_cnt as ""BMC_CNT"", billmast.bm_no as ""BM_NO"", testresult.pd_code as ""PD_CODE"", " &
             "testresult.tsc_pdcodesub as ""TSC_PDCODESUB"", testresult.pdc_testreptype as ""PDC_REPTYPE"", testresult.pdc_testreptype as ""PDC_TESTREPTYPE"", procedure.pg_code as ""PG_CODE"", " &
-            "testresult.smc_slno as ""SMC_SLNO"", nvl(testresult.tsc_printed, 'N') as ""tsc_printed"", nvl(testresult.tsc_resulthide, 'N') as ""tsc_resulthide"" " &
+            "testresult.smc_slno as ""SMC_SLNO"", nvl(testresult.tsc_printed, 'N') as ""tsc_printed"", nvl(testresult.tsc_resulthide, 'N') as ""tsc_resulthide"", nvl(testresult.tsc_resulthide, 'N') as ""tsc_resulthideParam"" " &
             "from testresult join billmast on billmast.bmc_slno = testresult.bmc_slno join procedure on procedure.pd_code = testresult.tsc_pdcodesub "
 
         ''' <summary>
@@ -197,7 +197,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>The bill's entered results, for the preview before verification.</summary>
         Public Function GetSelectedResultForTempPrint(ByVal bmcSlno As String) As DataTable
-            Return DataAccess.Query("select " & PrintColumns.Replace("""tsc_resulthide""", """tsc_resulthideParam""") &
+            Return DataAccess.Query("select " & PrintColumns &
                                     "where testresult.bmc_slno = @p0 and testresult.tsc_entered in ('Y', 'J') order by testresult.bmc_cnt, testresult.tsc_slno", bmcSlno)
         End Function
 
