@@ -67,7 +67,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 "testresult.tsc_abnormal as ""TSC_ABNORMAL"", testresult.tsd_panicinfodate as ""TSD_PANICINFODATE"", testresult.tsc_panictowhom as ""TSC_PANICTOWHOM"", " &
                 "equipment.eq_name as ""EQ_NAME"", testresult.eq_code as ""EQ_CODE"", testresult.tsc_worklistno as ""TSC_WORKLISTNO"", procedure.pdn_duration as ""Pdn_Duration"", " &
                 "cast(extract(epoch from now() - testresult.bmd_coll) / 60 as integer) as ""ActElapsetime"", " &
-                "cast(extract(epoch from now() - testresult.bmd_coll) / 3600 as integer) || 'h ' || mod(cast(extract(epoch from now() - testresult.bmd_coll) / 60 as integer), 60) || 'm' as ""Elapsetime"", " &
+                "cast(floor(extract(epoch from now() - testresult.bmd_coll) / 3600) as integer) || 'h ' || mod(cast(floor(extract(epoch from now() - testresult.bmd_coll) / 60) as integer), 60) || 'm' as ""Elapsetime"", " &
                 "billmast.bm_no as ""BM_NO"", billmast.bmc_ipop as ""BMC_IPOP"", billmast.ip_no as ""IP_NO"", billmast.do_code as ""DO_CODE"", billmast.pt_no as ""PT_NO"", billmast.ttc_pttype as ""ttc_pttype"", " &
                 "doctor.doc_name as ""DOC_NAME"", patient.sac_alias as ""Sac_Alias"", patient.ptc_name as ""PTC_NAME"", patient.ptc_sex as ""PTC_SEX"", " &
                 "patient.ptn_yearage as ""PTN_YEARAGE"", patient.ptn_monthage as ""PTN_MONTHAGE"", patient.ptn_dayage as ""PTN_dAYAGE"", hospital.hoc_name as ""HospitalName"" " &

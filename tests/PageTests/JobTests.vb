@@ -75,12 +75,14 @@ Public Class JobTests
     Public Sub SavingWritesTheResults()
         Dim page As String = site.PickRow(site.Open(), 0)
         page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
-        page = site.Click(page, "BtnTempSaveButton")
+        page = site.Click(page, "BtnTempSaveButton", changes:=Site.Changes("grdResult$ctl02$hidPanicInfoTime", "15/12/2026 08:15:00 PM", "grdResult$ctl02$hidPanicInfoDetails", "Dr. Joseph"))
         Assert.Contains("Info: Data saved successfully", Site.Messages(page))
-        Dim row As DataRow = Site.Query("select tsn_result, tsc_entered, lt_code from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)
+        Dim row As DataRow = Site.Query("select tsn_result, tsc_entered, lt_code, tsd_panicinfodate, tsc_panictowhom from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)
         Assert.Equal(95D, CDec(row("tsn_result")))
         Assert.Equal("Y", row("tsc_entered"))
         Assert.Equal("T1", row("lt_code"))
+        Assert.Equal(New Date(2026, 12, 15, 20, 15, 0), row("tsd_panicinfodate"))
+        Assert.Equal("Dr. Joseph", row("tsc_panictowhom"))
     End Sub
 
     <Fact>

@@ -37,6 +37,12 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub TheElapsedTimeCountsWholeHours()
+        Site.Execute("update testresult set bmd_coll = now() - interval '50 minutes' where bmc_slno = 'B1'")
+        Assert.Equal("0h 50m", Site.Text(site.Open(), "DivSampleTime"))
+    End Sub
+
+    <Fact>
     Public Sub AFixedHeadResultHoldsAtMost25Characters()
         Dim page As String = AddResult(2, "cmbResultEdit", "Yellow", "txtFixedheadEdit", New String("x"c, 19), "cmblabTechnician", "T1")
         Assert.Contains("Warning: Result exceeds maximum length", Site.Messages(page))
