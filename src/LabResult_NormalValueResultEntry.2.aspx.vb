@@ -126,7 +126,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                         grdResult.DataBind()
                     End If
                 End If
-                If Not IsNothing(dtbResult.Rows(0).Item("BMC_IPOP")) AndAlso dtbResult.Rows(0) _
+                If Not IsDBNull(dtbResult.Rows(0).Item("BMC_IPOP")) AndAlso dtbResult.Rows(0) _
                     .Item("BMC_IPOP").Trim.Length > 0 Then
                     Select Case dtbResult.Rows(0).Item("BMC_IPOP").Trim
                         Case "I"
@@ -180,7 +180,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                 If Not IsDBNull(dtbResult.Rows(0).Item("PT_NO")) Then
                     BtnInfectionDiseaseMarking.Visible = True
                 Else
-                    BtnInfectionDiseaseMarking.Visible = True
+                    BtnInfectionDiseaseMarking.Visible = False
                 End If
 
                 Dim PatientAlignedAge As String = ""
@@ -243,7 +243,7 @@ Partial Public Class LabResult_NormalValueResultEntry
 
             End If
             '''To check interpretaion
-            dtbResult = _labBLL.GetInterPretation(Request("BmcSlno"), Request("bmcCnt"), strPDCode.Trim(), strPDCode.Trim(), "Y"c, "N"c, "N")
+            dtbResult = _labBLL.GetInterPretation(Request("BmcSlno"), Request("bmcCnt"), Trim(strPDCode), Trim(strPDCode), "Y"c, "N"c, "N")
             If dtbResult.Rows.Count > 0 Then
                 If Not IsDBNull(dtbResult.Rows(0).Item("interepretation")) Then
                     ckGroupInterpretation.Text = dtbResult.Rows(0).Item("interepretation")

@@ -463,7 +463,7 @@ Partial Class LabResult_NormalValueResultEntry
                             If Val(txtresultEdit.Text.Trim) < Val(lblPanicFrm.InnerText.Trim) Then
                                 lblPanicStatus.Text = "Panic"
                                 chkPanic.Checked = True
-                            ElseIf Val(txtresultEdit.Text.Trim) > Val(lblPanicTo.InnerText.Trim) Then
+                            ElseIf Val(lblPanicTo.InnerText.Trim) > 0 And Val(txtresultEdit.Text.Trim) > Val(lblPanicTo.InnerText.Trim) Then
                                 lblPanicStatus.Text = "Panic"
                                 chkPanic.Checked = True
                             Else
@@ -475,7 +475,7 @@ Partial Class LabResult_NormalValueResultEntry
                             If Val(txtresultEdit.Text.Trim) < Val(lblNormFrm.InnerText.Trim) Then
                                 lblNormalStatus.Text = "Abnormal"
                                 chkAbnormal.Checked = True
-                            ElseIf Val(txtresultEdit.Text.Trim) > Val(lblNormTo.InnerText.Trim) Then
+                            ElseIf Val(lblNormTo.InnerText.Trim) > 0 And Val(txtresultEdit.Text.Trim) > Val(lblNormTo.InnerText.Trim) Then
                                 lblNormalStatus.Text = "Abnormal"
                                 chkAbnormal.Checked = True
                             Else
@@ -519,7 +519,7 @@ Partial Class LabResult_NormalValueResultEntry
             End If
             _genFn.RunScript(Me, "$('#ancInter').show();")
 
-            btnPreValue.Visible = True
+            btnPreValue.Visible = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count > 0
             btnproremarks.Visible = True
             btnNormalList.Visible = True
 

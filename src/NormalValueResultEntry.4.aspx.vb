@@ -82,7 +82,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                         If _LABParameterSettingDTO.ShwPanicAlert = "Y" Then
                             Exit Sub
                         End If
-                    ElseIf Val(txtresultEdit.Text.Trim) > Val(lblPanicTo.InnerText.Trim) Then
+                    ElseIf Val(lblPanicTo.InnerText.Trim) > 0 And Val(txtresultEdit.Text.Trim) > Val(lblPanicTo.InnerText.Trim) Then
                         lblPanicStatus.Text = "Panic"
                         chkPanic.Checked = True
                         If _LABParameterSettingDTO.ShwPanicAlert = "Y" Then
@@ -97,7 +97,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                 If Val(lblNormFrm.InnerText.Trim) > 0 Or Val(lblNormTo.InnerText.Trim) > 0 Then
                     If Val(txtresultEdit.Text.Trim) < Val(lblNormFrm.InnerText.Trim) Then
                         lblNormalStatus.Text = "Abnormal"
-                    ElseIf Val(txtresultEdit.Text.Trim) > Val(lblNormTo.InnerText.Trim) Then
+                    ElseIf Val(lblNormTo.InnerText.Trim) > 0 And Val(txtresultEdit.Text.Trim) > Val(lblNormTo.InnerText.Trim) Then
                         lblNormalStatus.Text = "Abnormal"
                     Else
                         lblNormalStatus.Text = "Normal"
@@ -120,7 +120,7 @@ Partial Public Class LabResult_NormalValueResultEntry
         End If
 
         _genFn.RunScript(Me, "$('#ancInter').show();", True)
-        btnPreValue.Visible = True
+        btnPreValue.Visible = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count > 0
         btnNormalList.Visible = True
         btnproremarks.Visible = True
 
@@ -151,7 +151,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                     Dim resultValue As String
                     resultValue = CType(grv.FindControl("txtResult"), HtmlInputText).Value.Trim
                     If CType(grv.FindControl("chkCharacterInRow"), HtmlInputCheckBox).Checked = False Then
-                        If Val(CType(grv.FindControl("txtResult"), HtmlInputText).Value.Trim) > 0 Then
+                        If Val(CType(grv.FindControl("txtResult"), HtmlInputText).Value.Trim) <> 0 Then
                             .TSN_RESULT = Val(CType(grv.FindControl("txtResult"), HtmlInputText).Value.Trim)
                         Else
                             .TSN_RESULT = 0
@@ -237,7 +237,7 @@ Partial Public Class LabResult_NormalValueResultEntry
 
                         Else
                             If .PANIC_FROM > 0 Or .PANIC_TO > 0 Then
-                                If (.TSN_RESULT < .PANIC_FROM Or .TSN_RESULT > .PANIC_TO) And Val(.TSN_RESULT) <> 0 Then
+                                If (.TSN_RESULT < .PANIC_FROM Or (.PANIC_TO > 0 And .TSN_RESULT > .PANIC_TO)) And Val(.TSN_RESULT) <> 0 Then
                                     .TSC_PANIC = "Y"
                                 Else
                                     .TSC_PANIC = "N"
@@ -322,7 +322,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                     .EQ_CODE = CType(grv.FindControl("hidEquipment"), HtmlInputHidden).Value.Trim
                 End With
 
-                If _dto.TSN_RESULT > 0 Or _dto.TSC_RESULT.Trim.Length > 0 Or CType(grv.FindControl("HidFormula"), HtmlInputHidden).Value.Trim = "Y" Then
+                If _dto.TSN_RESULT <> 0 Or _dto.TSC_RESULT.Trim.Length > 0 Or CType(grv.FindControl("HidFormula"), HtmlInputHidden).Value.Trim = "Y" Then
                     _lstDTO.Add(_dto)
                 End If
             Next

@@ -127,7 +127,7 @@ Partial Class LabResult_NormalValueResultEntry
                     If CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Length > 0 Then
                         If Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) > 0 Then
                             If Val(CType(e.Row.FindControl("hidPanicFrom"), HtmlInputHidden).Value.Trim()) > 0 Or Val(CType(e.Row.FindControl("hidPanicTo"), HtmlInputHidden).Value.Trim()) > 0 Then
-                                If Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) < Val(CType(e.Row.FindControl("hidPanicFrom"), HtmlInputHidden).Value.Trim()) Or Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) > Val(CType(e.Row.FindControl("hidPanicTo"), HtmlInputHidden).Value.Trim()) Then
+                                If Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) < Val(CType(e.Row.FindControl("hidPanicFrom"), HtmlInputHidden).Value.Trim()) Or (Val(CType(e.Row.FindControl("hidPanicTo"), HtmlInputHidden).Value.Trim()) > 0 And Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) > Val(CType(e.Row.FindControl("hidPanicTo"), HtmlInputHidden).Value.Trim())) Then
                                     CType(e.Row.FindControl("BtnEntrePanicDetails"), HtmlGenericControl).Style.Add("display", "block")
                                 Else
                                     CType(e.Row.FindControl("BtnEntrePanicDetails"), HtmlGenericControl).Style.Add("display", "none")
@@ -150,7 +150,7 @@ Partial Class LabResult_NormalValueResultEntry
                     If CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Length > 0 Then
                         If Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) > 0 Then
                             If Val(CType(e.Row.FindControl("hidFromNorm"), HtmlInputHidden).Value.Trim()) > 0 Or Val(CType(e.Row.FindControl("hidToNorm"), HtmlInputHidden).Value.Trim()) > 0 Then
-                                If Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) < Val(CType(e.Row.FindControl("hidFromNorm"), HtmlInputHidden).Value.Trim()) Or Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) > Val(CType(e.Row.FindControl("hidToNorm"), HtmlInputHidden).Value.Trim()) Then
+                                If Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) < Val(CType(e.Row.FindControl("hidFromNorm"), HtmlInputHidden).Value.Trim()) Or (Val(CType(e.Row.FindControl("hidToNorm"), HtmlInputHidden).Value.Trim()) > 0 And Val(CType(e.Row.FindControl("txtResult"), HtmlInputText).Value.Trim()) > Val(CType(e.Row.FindControl("hidToNorm"), HtmlInputHidden).Value.Trim())) Then
                                     CType(e.Row.FindControl("DivAbnormal"), HtmlGenericControl).Style.Add("display", "block")
                                 Else
                                     CType(e.Row.FindControl("DivAbnormal"), HtmlGenericControl).Style.Add("display", "none")

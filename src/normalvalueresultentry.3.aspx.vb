@@ -138,16 +138,15 @@ Partial Class LabResult_NormalValueResultEntry
                     If chkCharacter.Checked = False Then
                         ' The abnormal box is recomputed only for numeric results, and only when
                         ' at least one bound is above zero. Otherwise it keeps whatever the user
-                        ' set. Val of an empty result is 0, so with a range of 3.5 to 5.1 an empty
-                        ' result counts as low. With bounds 4 and 0, any result above 0 also
-                        ' counts as abnormal, because the upper test compares against 0.
+                        ' set. An empty result is never low, and an upper bound of 0 sets no
+                        ' upper limit, so with bounds 4 and 0 only results below 4 are abnormal.
                         If (Val(lblNormFrm.InnerText.Trim) > 0 Or Val(lblNormTo.InnerText.Trim) > 0) Then
 
-                            If Val(txtresultEdit.Text.Trim) < Val(lblNormFrm.InnerText.Trim) Then
+                            If txtresultEdit.Text.Trim.Length > 0 And Val(txtresultEdit.Text.Trim) < Val(lblNormFrm.InnerText.Trim) Then
                                 ' This sets the checkbox itself, and TSC_ABNORMAL is later taken
                                 ' from that checkbox.
                                 chkAbnormal.Checked = True
-                            ElseIf Val(txtresultEdit.Text.Trim) > Val(lblNormTo.InnerText.Trim) Then
+                            ElseIf Val(lblNormTo.InnerText.Trim) > 0 And Val(txtresultEdit.Text.Trim) > Val(lblNormTo.InnerText.Trim) Then
                                 chkAbnormal.Checked = True
                             Else
                                 chkAbnormal.Checked = False
@@ -170,7 +169,7 @@ Partial Class LabResult_NormalValueResultEntry
                         Else
                             _GenFn.RunScript(Me, "$('#ancProgrmComment').hide();", False)
                         End If
-                        btnPreValue.Visible = True
+                        btnPreValue.Visible = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count > 0
                         btnNormalList.Visible = True
                         btnproremarks.Visible = True
                         _GenFn.RunScript(Me, "$('#ancInter').show();", True)
@@ -180,7 +179,7 @@ Partial Class LabResult_NormalValueResultEntry
                     End If
                     Dim EnteredDate As DateTime
                     If txtEnteredDate.Value.Trim.Length <= 0 Then
-                        btnPreValue.Visible = True
+                        btnPreValue.Visible = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count > 0
                         btnNormalList.Visible = True
                         btnproremarks.Visible = True
                         _GenFn.RunScript(Me, "ShowError('Warning','Please enter entered date ')", True)
@@ -210,19 +209,17 @@ Partial Class LabResult_NormalValueResultEntry
                                 End If
 
                                 _GenFn.RunScript(Me, "$('#ancInter').show();", True)
-                                btnPreValue.Visible = True
+                                btnPreValue.Visible = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count > 0
                                 btnNormalList.Visible = True
                                 btnproremarks.Visible = True
                                 Return False
                             End If
                         End If
                     End If
-                    ' TSD_ENTDATE comes from the row's stored entered date, not from
-                    ' txtEnteredDate, which is only validated in this method. This format allows a
-                    ' one-digit hour. Empty or unparsable text falls back to the current server
-                    ' time.
+                    ' TSD_ENTDATE is the entered date validated above. Unparsable text falls back
+                    ' to the current server time.
                     Dim dtentered As New Date
-                    If _GenFn.ConvertToDate(CType(oRow.FindControl("hidEnteredDate"), HtmlInputHidden).Value.Trim, dtentered, "dd/MM/yyyy h:mm:ss tt") = False Then
+                    If _GenFn.ConvertToDate(txtEnteredDate.Value.Trim, dtentered, "dd/MM/yyyy hh:mm:ss tt") = False Then
                         dtentered = Date.Now
                     End If
 
@@ -239,6 +236,7 @@ Partial Class LabResult_NormalValueResultEntry
                     drowdt("PANIC_FROM") = Val(lblPanicFrm.InnerText.Trim)
                     drowdt("PANIC_TO") = Val(lblPanicTo.InnerText.Trim)
                     drowdt("PDC_RESULTREMARK") = (CType(oRow.FindControl("hidProremark"), HtmlInputHidden).Value.Trim)
+                    drowdt("TSC_INTERPRETATION") = hidInterPRemark.Value.Trim
                     If chkPanic.Checked = True Then
                         drowdt("TSC_PANIC") = "Y"
                     Else

@@ -200,7 +200,7 @@ Partial Class LabResult_NormalValueResultEntry
                                     ' Val turns blank or non-numeric text into 0, and 0 is read as
                                     ' no bound. For example, 3.5 and 5.5 show as 3.5-5.5, 10 and 0
                                     ' show as >10, and 0 and 5 show as <5.
-                                    If Val(DR("NRN_VAL_FROM")) > 0 And Val(DR("NRN_VAL_TO")) > 0 Then
+                                    If Val(DR("NRN_VAL_FROM")) <> 0 And Val(DR("NRN_VAL_TO")) > 0 Then
 
                                         _HtmlTable += "<td>" & HtmlText(DR("NRN_VAL_FROM")) & "-" & HtmlText(DR("NRN_VAL_TO")) & "</td>"
 

@@ -59,11 +59,11 @@ Partial Public Class LabResult_NormalValueResultEntry
             End If
 
         Catch ex As Exception
-            ' On any failure, including a missing "bmcslno", "ptid" or "pdcode" key, the reply
-            ' holds only an empty PatientID, with no testname or remarks keys.
-            Dim dictionaryPNT As New Dictionary(Of String, String)()
-            dictionaryPNT.Add("PatientID", "")
-            Return dictionaryPNT
+            ' Any failure, including a missing "bmcslno", "ptid" or "pdcode" key, is logged and
+            ' answered as an error.
+            Dim _GenFun As New GenFunction
+            _GenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Throw
 
         Finally
 
@@ -91,6 +91,7 @@ Partial Public Class LabResult_NormalValueResultEntry
         Catch ex As Exception
             Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Throw
         End Try
 
 
@@ -125,11 +126,8 @@ Partial Public Class LabResult_NormalValueResultEntry
         Catch ex As Exception
             Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method Name : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception Name: " & ex.Message & " Exception Source : " & ex.Source, Nothing, "", "")
-            ' The error reply is "N" for both keys, the same as a normal result.
-            Dim dicResult As New Dictionary(Of String, String)
-            dicResult.Add("PanicAbnorm", "N")
-            dicResult.Add("PanAbnLevel", "N")
-            Return dicResult
+            ' The caller is answered with the error, not with a normal status.
+            Throw
         End Try
     End Function
 

@@ -26,7 +26,7 @@ create table patient (pt_no varchar(20) primary key, sac_alias varchar(10), ptc_
     ptc_sex char(1) not null, ptn_yearage integer not null default 0, ptn_monthage integer not null default 0,
     ptn_dayage integer not null default 0);
 create table billmast (bmc_slno varchar(20) primary key, bm_no varchar(20) not null, pt_no varchar(20) not null,
-    do_code varchar(10), bmc_ipop char(1) not null default 'O', ip_no varchar(20), ttc_pttype varchar(2) not null default 'GN');
+    do_code varchar(10), bmc_ipop char(1) default 'O', ip_no varchar(20), ttc_pttype varchar(2) not null default 'GN');
 create table equipment (eq_code varchar(10) primary key, eq_name varchar(100) not null);
 -- One row a test of a bill; the normal and panic bounds are those of the patient when the sample was taken.
 create table testresult (ho_code varchar(10) not null, lb_code varchar(10) not null, bmc_slno varchar(20) not null,

@@ -24,6 +24,10 @@ Public Class JobTests
         Assert.Equal("Yellow", RowValue(page, 2, "cmbFixedHeadResult"))
         Assert.False(Site.Fields(page).ContainsKey("grdResult$ctl02$txtFixedheadValue"))
         Assert.True(Site.Fields(page).ContainsKey("grdResult$ctl03$txtFixedheadValue"))
+        Site.Execute("update billmast set bmc_ipop = null where bmc_slno = 'B1'")
+        Assert.Equal("Mr. John Mathew", Site.Text(site.Open(), "DivPtName"))
+        site.Url = Site.PagePath & "?BmcSlno=B1&bmcCnt=1&Module=LR&TestPdCode=GLU&BillwiseNormValue=Y&SmcSlno=S1"
+        Assert.Empty(Site.Messages(site.Open()))
     End Sub
 
     <Fact>
@@ -36,6 +40,7 @@ Public Class JobTests
         Assert.Contains("Hexokinase", page)
         Assert.Contains(">05/01/2026<", page)
         Assert.Contains("Procedure : Glucose", page)
+        Assert.Contains("id=""btnPreValue""", page)
     End Sub
 
     <Fact>
@@ -64,25 +69,28 @@ Public Class JobTests
 
     <Fact>
     Public Sub AddingAResultPutsItIntoTheGrid()
+        Dim entered As String = Date.Now.AddMinutes(-30).ToString("dd/MM/yyyy hh:mm:ss tt", Globalization.CultureInfo.InvariantCulture)
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1", "txtEnteredDate", entered))
         Assert.Empty(Site.Messages(page))
         Assert.Equal("95.000", RowValue(page, 0, "txtResult"))
         Assert.Equal("T1", RowValue(page, 0, "hidLabTecCode"))
+        Assert.Equal(entered, RowValue(page, 0, "hidEnteredDate"))
     End Sub
 
     <Fact>
     Public Sub SavingWritesTheResults()
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1", "hidInterPRemark", "Repeat after fasting"))
         page = site.Click(page, "BtnTempSaveButton", changes:=Site.Changes("grdResult$ctl02$hidPanicInfoTime", "15/12/2026 08:15:00 PM", "grdResult$ctl02$hidPanicInfoDetails", "Dr. Joseph"))
         Assert.Contains("Info: Data saved successfully", Site.Messages(page))
-        Dim row As DataRow = Site.Query("select tsn_result, tsc_entered, lt_code, tsd_panicinfodate, tsc_panictowhom from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)
+        Dim row As DataRow = Site.Query("select tsn_result, tsc_entered, lt_code, tsd_panicinfodate, tsc_panictowhom, tsc_interpretation from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)
         Assert.Equal(95D, CDec(row("tsn_result")))
         Assert.Equal("Y", row("tsc_entered"))
         Assert.Equal("T1", row("lt_code"))
         Assert.Equal(New Date(2026, 12, 15, 20, 15, 0), row("tsd_panicinfodate"))
         Assert.Equal("Dr. Joseph", row("tsc_panictowhom"))
+        Assert.Equal("Repeat after fasting", row("tsc_interpretation"))
     End Sub
 
     <Fact>
@@ -154,5 +162,6 @@ Public Class JobTests
     Public Sub AnImmunologyResultGivesTheStatusOfItsRange()
         Dim answer As Dictionary(Of String, Object) = site.PageMethod("GetImmuRsltStatus", Site.Changes("reslt", "50", "pdcodes", "CRP", "gtype", "M", "bmcslno", "B1", "bmccnt", "1"))
         Assert.Equal("A", answer("PanicAbnorm"))
+        Assert.Throws(Of KeyNotFoundException)(Function() site.PageMethod("GetImmuRsltStatus", Site.Changes("reslt", "50", "pdcodes", "CRP")))
     End Sub
 End Class

@@ -19,6 +19,39 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub AZeroUpperLimitSetsNoUpperBound()
+        Site.Execute("update testresult set tsn_to_norm = 0, panic_to = 0 where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'; update normalrange set nrn_male_to = 0, panic_male_to = 0 where pd_code = 'GLU'")
+        Dim page As String = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "95"))
+        Assert.Equal("", Site.Text(page, "lblPanicStatus"))
+        Assert.Equal("Normal", Site.Text(page, "lblNormalStatus"))
+        page = AddResult(0, "txtresultEdit", "95", "cmblabTechnician", "T1")
+        Assert.Equal("N", Site.Fields(page)("grdResult$ctl02$hidAbnormal"))
+        Assert.DoesNotMatch("id=""grdResult_ctl02_(BtnEntrePanicDetails|DivAbnormal)_0""[^>]*display:\s*block", page)
+        site.Click(page, "BtnTempSaveButton")
+        Assert.Equal({"N", "N"}, Site.Query("select tsc_panic, tsc_abnormal from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0).ItemArray)
+        site.Url &= "&Edit=Y"
+        page = site.Open()
+        Assert.DoesNotMatch("id=""grdResult_ctl02_DivAbnormal_0""[^>]*display:\s*block", page)
+        Assert.Equal("Normal", Site.Text(site.PickRow(page, 0), "lblNormalStatus"))
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyResultIsNotAbnormalAndANegativeOneIsSaved()
+        Assert.Equal("N", Site.Fields(AddResult(0, "cmblabTechnician", "T1"))("grdResult$ctl02$hidAbnormal"))
+        site.Click(AddResult(0, "txtresultEdit", "-3", "cmblabTechnician", "T1"), "BtnTempSaveButton")
+        Assert.Equal(-3D, CDec(Site.Query("select tsn_result from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ThePreviousResultsButtonNeedsTheSearchRight()
+        Site.Execute("delete from usermenu where cmenu_uniqueid = 'TEST_RESULT_SEARCH'")
+        Dim page As String = site.PickRow(site.Open(), 0)
+        Assert.DoesNotContain("id=""btnPreValue""", page)
+        Assert.DoesNotContain("id=""btnPreValue""", site.Click(page, "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "95")))
+        Assert.DoesNotContain("id=""btnPreValue""", site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "0")))
+    End Sub
+
+    <Fact>
     Public Sub ACharacterResultIsPanicOnlyWhenMarkedSo()
         Dim page As String = site.Click(site.PickRow(site.Open(), 0), "btnCheckPnic", changes:=Site.Changes("txtresultEdit", "Turbid", "chkCharacter", "on", "chkPanic", "on"))
         Assert.Equal("Panic", Site.Text(page, "lblPanicStatus"))
