@@ -63,7 +63,7 @@ Partial Public Class LabResult_NormalValueResultEntry
 
     Private Sub CheckPanic()
 
-        Dim _LABParameterSettingDTO As New LABParameterSettingDTO
+        Dim _LABParameterSettingDTO As LABParameterSettingDTO
         _genFn.CheckSession()
 
         _LABParameterSettingDTO = _labBLL.GetLabParameter(Session("HoCode"), Session("LbCode"))
@@ -139,7 +139,6 @@ Partial Public Class LabResult_NormalValueResultEntry
         Dim _LABParameterSettingDTO As LABParameterSettingDTO
 
         _genFunction.CheckSession()
-        _LABParameterSettingDTO = New LABParameterSettingDTO
         _LABParameterSettingDTO = _LabResultBLL.GetLabParameter(Session("HoCode"), Session("LbCode"))
         ResultAdd()
 

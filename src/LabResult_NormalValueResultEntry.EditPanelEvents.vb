@@ -18,7 +18,7 @@ Partial Class LabResult_NormalValueResultEntry
                 ' that into the warning, and no range is loaded.
                 CategoryId = _labBLL.GetAgeCategory(hidPdCodetest.Value.Trim, CChar(hidSex.Value.Trim), CInt(hidYearAge.Value.Trim), CInt(hidMothAge.Value.Trim), CInt(hidDayAge.Value.Trim))
 
-                Dim dt As New DataTable
+                Dim dt As DataTable
                 dt = _labBLL.GetMethodWiseNormalRange(CategoryId.Trim, hidPdCodetest.Value.Trim, cmbmethod.SelectedValue.Trim)
 
                 If dt.Rows.Count > 0 Then
@@ -109,7 +109,7 @@ Partial Class LabResult_NormalValueResultEntry
                 ' An empty category skips the lookup, and the page shows zero panic values with
                 ' cleared normal labels.
                 If CategoryId.Trim.Length > 0 Then
-                    Dim dt As New DataTable
+                    Dim dt As DataTable
                     dt = _labBLL.GetNormalRange(CategoryId.Trim, hidPdCodetest.Value.Trim)
                     If dt.Rows.Count > 0 Then
                         If hidSex.Value = "M" Then
@@ -180,11 +180,10 @@ Partial Class LabResult_NormalValueResultEntry
             CheckPanic()
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             ' The log records the method name and the raw request URL, so a failed lookup can be
             ' traced to its test and patient parameters.
-            _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
-            _genFun.RunScript(Me, "ShowError('Warning','Failed to load normal value against method ');", False)
+            _genFn.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.RunScript(Me, "ShowError('Warning','Failed to load normal value against method ');", False)
         End Try
 
     End Sub
@@ -241,9 +240,6 @@ Partial Class LabResult_NormalValueResultEntry
 #Region "Interpretation Related Code - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -"
 
     Protected Sub btnInterpretation_ServerClick(sender As Object, e As EventArgs) Handles btnInterpretation.ServerClick
-        Dim _genFun As New GenFunction
-        Dim _labBLL As New LabResultBLL
-
         Try
 
             ' Visible is server-side, so the interpretation editor is only rendered into the page
@@ -252,8 +248,8 @@ Partial Class LabResult_NormalValueResultEntry
             ckInterpretation.Focus()
 
         Catch ex As Exception
-            _genFun.RunScript(Me, "ShowError('Warning','Failed to Load interpretation ');", False)
-            _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.RunScript(Me, "ShowError('Warning','Failed to Load interpretation ');", False)
+            _genFn.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
 
         End Try
 

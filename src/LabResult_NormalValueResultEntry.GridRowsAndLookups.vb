@@ -33,8 +33,6 @@ Partial Class LabResult_NormalValueResultEntry
     End Sub
 
     Protected Sub btnGroupInterPretation_Click(sender As Object, e As ImageClickEventArgs) Handles btnGroupInterPretation.Click
-        Dim _genFn As New GenFunction
-        Dim _labBLL As New LabResultBLL
         Try
             DivGroupInterpretation.Visible = True
             ckGroupInterpretation.Focus()
@@ -59,7 +57,7 @@ Partial Class LabResult_NormalValueResultEntry
         Try
             If e.Row.RowType <> DataControlRowType.Header And e.Row.RowType <> DataControlRowType.Footer Then
                 If CType(e.Row.FindControl("hidRepType"), HtmlInputHidden).Value.Trim() = "X" Then
-                    Dim dsFixedhead As New DataTable
+                    Dim dsFixedhead As DataTable
                     dsFixedhead = _labBLL.GetFixedHeadValues(CType(e.Row.FindControl("hidTestCode"), HtmlInputHidden).Value.Trim())
                     Dim i As New System.Web.UI.WebControls.ListItem("", "")
                     CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).DataSource = dsFixedhead
@@ -182,7 +180,7 @@ Partial Class LabResult_NormalValueResultEntry
                         ' All four keys must be non-empty, or the lookup is skipped and the row
                         ' keeps whatever interpretation it has.
                         If (Len(sMainPdCode) > 0 And Len(sTestCode) > 0 And Len(sBitemSlno) > 0 And Len(sBillNo) > 0) Then
-                            Dim _dt As New DataTable
+                            Dim _dt As DataTable
                             _dt = _labBLL.GetInterPretation(sBitemSlno, sBillNo, sMainPdCode, sTestCode, "N"c, "N"c, "N")
                             If _dt.Rows.Count > 0 Then
                                 ' A NULL interpretation leaves the row's text attribute unchanged.
@@ -211,8 +209,6 @@ Partial Class LabResult_NormalValueResultEntry
         Dim objLab As New LabResultBLL
         Dim dt As New DataTable
         Dim strHTML As New StringBuilder
-        strHTML.Append("")
-        Dim strBuilder As String = ""
         Try
             ' Len of a missing session value is 0, so an expired session gets a one-item "Session
             ' Expired" list instead of data.
@@ -281,7 +277,6 @@ Partial Class LabResult_NormalValueResultEntry
         Dim genFn As New GenFunction
         Try
             Dim bmcslno As String = Request("BmcSlno")
-            Dim tbl As New Table
             Dim dtFixed As DataTable = New MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"), HttpContext.Current.Session("UserCode"), HttpContext.Current.Session("UserName"), "LR", "S", "")
             Dim iContainAllowhiddenResult As Integer = 0
 
@@ -297,8 +292,7 @@ Partial Class LabResult_NormalValueResultEntry
             dtPreview.Columns.Add("REPTYPE")
             dtPreview.Columns.Add("PGCODE")
             dtPreview.Columns.Add("SMC_SLNO")
-            Dim Selecteditems As New DataTable
-            Selecteditems = New LabResultBLL().GetSelectedResultForTempPrint(bmcslno)
+            Dim Selecteditems As DataTable = _labBLL.GetSelectedResultForTempPrint(bmcslno)
             Dim dr As DataRow
             For Each dtrow In Selecteditems.Rows
                 dr = dtPreview.NewRow

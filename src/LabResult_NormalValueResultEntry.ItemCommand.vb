@@ -18,8 +18,7 @@ Partial Class LabResult_NormalValueResultEntry
     Private Sub ItemCommand(ByVal index As Integer)
         Try
             clear()
-            Dim labParasetting As New LABParameterSettingDTO
-            labParasetting = _labBLL.GetLabParameter(Session("HoCode"), Session("OutletCode"))
+            Dim labParasetting As LABParameterSettingDTO = _labBLL.GetLabParameter(Session("HoCode"), Session("OutletCode"))
             Dim rightcount As Integer = 0
             rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_LABTECH_CHANGE'").Count
 
@@ -30,7 +29,6 @@ Partial Class LabResult_NormalValueResultEntry
             End If
 
 
-            rightcount = 0
             rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='PROVI_RESULTMARK_INENTRY'").Count
 
             If rightcount > 0 Then
@@ -39,7 +37,6 @@ Partial Class LabResult_NormalValueResultEntry
                 DivProResult.Visible = False
             End If
 
-            rightcount = 0
             rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='TEST_RESULT_SEARCH'").Count
 
             If rightcount > 0 Then
@@ -48,11 +45,9 @@ Partial Class LabResult_NormalValueResultEntry
                 btnPreValue.Visible = False
             End If
 
-            rightcount = 0
 
             Dim rows As GridViewRow = grdResult.Rows(index)
             Dim dtmethod As DataTable
-            dtmethod = New DataTable
             dtmethod = _labBLL.GetLabMethod(" and  LABMETHOD.PD_CODE='" & DirectCast(rows.FindControl("hidTestCode"), HtmlInputHidden).Value.Trim.Replace("'", "''") & "'  and TSC_STATUS='Y' ")
             If Not IsNothing(dtmethod) Then
                 If dtmethod.Rows.Count > 0 Then
@@ -73,13 +68,10 @@ Partial Class LabResult_NormalValueResultEntry
             End If
 
 
-            rows = Nothing
-            rows = grdResult.Rows(index)
             hidRepType.Value = DirectCast(rows.FindControl("hidRepType"), HtmlInputHidden).Value.Trim
             If DirectCast(rows.FindControl("hidRepType"), HtmlInputHidden).Value.Trim = "X" Then
                 divResultCalcStatus.Visible = True
                 Dim dtTable As DataTable
-                dtTable = New DataTable
                 dtTable = _labBLL.GetFixedHeadValues(DirectCast(rows.FindControl("hidTestCode"), HtmlInputHidden).Value.Trim)
 
                 Dim ItemNull As ListItem = New ListItem("", "")
@@ -121,7 +113,6 @@ Partial Class LabResult_NormalValueResultEntry
                 chkCharacter.Visible = True
             End If
 
-            rightcount = 0
             rightcount = CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_INTERPRETATION_EDIT'").Count
             If rightcount > 0 And DirectCast(rows.FindControl("hidInterPretation"), HtmlInputHidden).Value.Trim = "Y" Then
                 _genFn.RunScript(Me, "$('#ancInter').show();")
@@ -240,11 +231,8 @@ Partial Class LabResult_NormalValueResultEntry
             Dim strtechnicianCode As String
             strtechnicianCode = ""
             If DirectCast(rows.FindControl("hidLabTecCode"), HtmlInputHidden).Value.Trim = "" Then
-                Dim udtLabResultBLL As LabResultBLL
-                udtLabResultBLL = New LabResultBLL()
-
                 Dim dtLabTechnicain As DataTable
-                dtLabTechnicain = udtLabResultBLL.GetDefaultLabTechnician(Session("UserCode"))
+                dtLabTechnicain = _labBLL.GetDefaultLabTechnician(Session("UserCode"))
 
                 If dtLabTechnicain.Rows.Count > 0 Then
                     strtechnicianCode = dtLabTechnicain.Rows(0)("LT_CODE")
@@ -296,7 +284,6 @@ Partial Class LabResult_NormalValueResultEntry
                     PAGRPCODE = _labBLL.GetAgeCategory(hidPdCodetest.Value.Trim, hidSex.Value.Trim, hidYearAge.Value.Trim, hidMothAge.Value.Trim, hidDayAge.Value.Trim)
 
                     Dim DtNormal As DataTable
-                    DtNormal = New DataTable
                     DtNormal = _labBLL.GetMethodWiseNormalRange(PAGRPCODE.Trim, hidPdCodetest.Value.Trim, methodvalue.Trim)
 
                     If DtNormal.Rows.Count > 0 Then
@@ -382,7 +369,6 @@ Partial Class LabResult_NormalValueResultEntry
             HidNrmInCar.Value = Val(DirectCast(rows.FindControl("HidNorCharacter"), HtmlInputHidden).Value)
 
             Dim dtval As DataTable
-            dtval = New DataTable
 
             Dim itm As ListItem = New ListItem("--Select --", "")
             dtval = _labBLL.GetProcedureUnits(DirectCast(rows.FindControl("hidTestCode"), HtmlInputHidden).Value.Trim, "")
@@ -551,7 +537,6 @@ Partial Class LabResult_NormalValueResultEntry
             If Len(interpGroup) = 0 Or ckInterpretation.Text.Trim.Length < 0 Then
 
                 Dim dtInterpretation As DataTable
-                dtInterpretation = New DataTable
 
                 Dim MainPdCode As String
                 Dim PdCode As String

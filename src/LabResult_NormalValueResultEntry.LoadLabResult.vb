@@ -22,8 +22,7 @@ Partial Public Class LabResult_NormalValueResultEntry
         Dim dtbResult As DataTable
         Try
             _genFn.CheckSession()
-            Dim DtProGroup As New DataTable
-            Dim DtDocGroup As New DataTable
+            Dim DtProGroup As DataTable
             Dim strPgCode As String = Session("PgCode")
             If strPgCode.Trim = "ALL" Then
                 DtProGroup = _labBLL.GetProcedureGroups(Request("Module"), Session("UserCode"))
@@ -42,7 +41,6 @@ Partial Public Class LabResult_NormalValueResultEntry
             bmcCount = Request("bmcCnt")
             Dim strLbCode As String = Session("LbCode").ToString().Trim()
             strPDCode = Request("PdCode")
-            dtbResult = New DataTable()
             Dim strWhere As String = ""
             Dim DefaultAllPrint As Integer = 0
             Dim themeInApplication As String =
@@ -50,8 +48,7 @@ Partial Public Class LabResult_NormalValueResultEntry
             If Not IsNothing(themeInApplication) Then
                 DefaultAllPrint = CInt(themeInApplication)
             End If
-            Dim objBO As LABParameterSettingDTO = New LABParameterSettingDTO()
-            objBO = _labBLL.GetLabParameter(CType(Session("HoCode"), String),
+            Dim objBO As LABParameterSettingDTO = _labBLL.GetLabParameter(CType(Session("HoCode"), String),
                                             CType(Session("LbCode"), String))
             strWhere = " and nvl(TESTRESULT.tsc_checked,'N') <> 'Y'"
             If Not IsNothing(Request("Edit")) Then
@@ -274,9 +271,9 @@ Partial Public Class LabResult_NormalValueResultEntry
         rowindex = Convert.ToInt32(e.CommandArgument)
         hidiitemslno.Value = rowindex
         ItemCommand(rowindex)
-        Dim row As GridViewRow = grdResult.Rows(CInt(rowindex))
+        Dim row As GridViewRow = grdResult.Rows(rowindex)
         row.Attributes.CssStyle.Add("background-color", "#8acae8")
-        hidControl.Value = CInt(rowindex)
+        hidControl.Value = rowindex
         divViewTreatment.Visible = True
 
     End Sub

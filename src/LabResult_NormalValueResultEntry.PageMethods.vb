@@ -18,10 +18,7 @@ Partial Public Class LabResult_NormalValueResultEntry
 
         Try
             Dim dtCategory As DataTable
-            Dim queryString As New System.Text.StringBuilder()
-            queryString.Clear()
             Dim remarks As String = ""
-            dtCategory = New DataTable()
             Dim bmcslno As String
             Dim pdcode As String
             Dim ptid As String
@@ -35,9 +32,9 @@ Partial Public Class LabResult_NormalValueResultEntry
                 Dim patient As String = dtCategory.Rows(0).Item("PATIENT").ToString()
                 ' Test name and remarks are converted to proper case, but the patient value is
                 ' returned as stored.
-                Dim test As String = StrConv(dtCategory.Rows(0).Item("TEST").ToString(), VbStrConv.ProperCase).ToString()
+                Dim test As String = StrConv(dtCategory.Rows(0).Item("TEST").ToString(), VbStrConv.ProperCase)
                 If Not IsDBNull(dtCategory.Rows(0).Item("REMARKS")) Then
-                    remarks = StrConv(dtCategory.Rows(0).Item("REMARKS").ToString(), VbStrConv.ProperCase).ToString()
+                    remarks = StrConv(dtCategory.Rows(0).Item("REMARKS").ToString(), VbStrConv.ProperCase)
                 Else
                     remarks = ""
                 End If
@@ -64,9 +61,6 @@ Partial Public Class LabResult_NormalValueResultEntry
             Dim _GenFun As New GenFunction
             _GenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Throw
-
-        Finally
-
         End Try
 
     End Function
@@ -75,7 +69,7 @@ Partial Public Class LabResult_NormalValueResultEntry
     Public Shared Function LoadPanicNorm(ByVal paramData As Dictionary(Of [String], [String])) As String
         Dim bllobj As LabResultBLL = New LabResultBLL()
 
-        Dim dtName As DataTable = New DataTable()
+        Dim dtName As DataTable
         Try
             Dim pdcodes As String = paramData.Item("pdcodes")
             Dim selectedVal As String = paramData.Item("selectedVal")
@@ -102,7 +96,6 @@ Partial Public Class LabResult_NormalValueResultEntry
         Dim dtName As New DataTable
         Try
             Dim PanicAbnorm As String = "N"
-            Dim PanAbnLevel As String = "N"
             Dim Gender As String = "G"
             ' Any gtype other than exactly "M" or "F", including lowercase or empty, is sent to
             ' the immunology lookup as "G".

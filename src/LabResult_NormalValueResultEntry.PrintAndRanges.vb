@@ -26,10 +26,8 @@ Partial Class LabResult_NormalValueResultEntry
             Dim DatRes As DataTable
             Dim TblPatInfo As DataTable
             TblPatInfo = New DataTable()
-            DatRes = New DataTable
             DatRes = _labBLL.GetResultVerification("", Web.HttpContext.Current.Session("lbCode"), " and TESTRESULT.PDC_TESTREPTYPE in ('N','X','I') and  TESTRESULT.tsc_entered in ('Y','J')", Web.HttpContext.Current.Session("HoCode"), Request("BmcSlno"), "", False, False, False, "")
             Dim ShowResult As Integer = 0
-            ShowResult = 0
             ' The caller may see hidden results only when the rights table held in ViewState
             ' contains the ALLOW_TO_VIEW_HIDDEN_RESU entry. A missing rights table throws here,
             ' and the catch turns that into the print error message.
@@ -310,7 +308,6 @@ Partial Class LabResult_NormalValueResultEntry
             ' whatever it held before.
             DivNormalvaluelist.InnerHtml = _HtmlTable
         Catch ex As Exception
-            Dim _genFn As New GenFunction
             _genFn.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             _genFn.RunScript(Me, "ShowError('Warning','Failed to load normal value list');", False)
         End Try
@@ -350,7 +347,6 @@ Partial Class LabResult_NormalValueResultEntry
                 GrdPreResult.DataSource = Ds
                 GrdPreResult.DataBind()
             Else
-                Dim Table As New DataTable
                 ' The empty result is still bound so that rows from an earlier postback are
                 ' cleared from the grid.
                 GrdPreResult.DataSource = Ds
@@ -359,7 +355,6 @@ Partial Class LabResult_NormalValueResultEntry
             End If
 
         Catch ex As Exception
-            Dim _genFn As New GenFunction
             _genFn.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             _genFn.RunScript(Me, "ShowError('Warning','Failed to load normal value list');", False)
         End Try

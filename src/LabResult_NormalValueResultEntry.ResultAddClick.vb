@@ -83,11 +83,6 @@ Partial Class LabResult_NormalValueResultEntry
                 btnSave.Focus()
             End If
 
-            Dim TestCode As String = ""
-            If grdResult.Rows.Count - 1 >= CInt(Val(hidControl.Value.Trim)) Then
-                TestCode = CType(grdResult.Rows(Val(hidControl.Value.Trim)).FindControl("hidTestCode"), HtmlInputHidden).Value.Trim
-            End If
-
         Catch ex As Exception
             ' The log entry records the method name, the message and the request URL.
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " &

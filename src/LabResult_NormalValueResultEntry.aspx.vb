@@ -31,7 +31,6 @@ Partial Public Class LabResult_NormalValueResultEntry
             txtEnteredDate.Value = System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
             FillCompo()
             LoadLabResult()
-            Dim i As Integer = 0
             ' This has to run after LoadLabResult, because the grid has no rows until then. Only
             ' the first row whose test code matches TestPdCode gets focus, since Exit Sub stops
             ' the loop.
@@ -48,27 +47,24 @@ Partial Public Class LabResult_NormalValueResultEntry
                     End If
                     Exit Sub
                 End If
-                i = i + 1
             Next
         End If
     End Sub
     Private Sub LoadRights()
-        Dim objMenu As MenuBLL = New MenuBLL
-        Dim DtUser_Rights As New DataTable
-        DtUser_Rights = objMenu.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
+        Dim DtUser_Rights As DataTable = New MenuBLL().GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LR", "S", "")
         ' The rights table is kept in ViewState so it is still available on postback.
         ViewState("Rights") = DtUser_Rights
-        If CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_INFEC_DISES_MARK'").Count > 0 Then
+        If DtUser_Rights.Select("CMENU_UNIQUEID='ALLOW_INFEC_DISES_MARK'").Count > 0 Then
             Me.BtnInfectionDiseaseMarking.Visible = True
         Else
             Me.BtnInfectionDiseaseMarking.Visible = False
         End If
-        If CType(ViewState("Rights"), DataTable).Select("CMENU_UNIQUEID='ALLOW_EDIT_RESULT_ENTRY_TIME'").Count > 0 Then
+        If DtUser_Rights.Select("CMENU_UNIQUEID='ALLOW_EDIT_RESULT_ENTRY_TIME'").Count > 0 Then
             txtEnteredDate.Disabled = False
         Else
             txtEnteredDate.Disabled = True
         End If
-        Dim objLab As LABParameterSettingDTO = New LABParameterSettingDTO
+        Dim objLab As LABParameterSettingDTO
         _genFn.CheckSession()
         objLab = _labBLL.GetLabParameter(Session("HoCode"), Session("LbCode"))
         hidPanicParam.Value = objLab.ShwPanicAlert
@@ -89,7 +85,7 @@ Partial Public Class LabResult_NormalValueResultEntry
     End Sub
 
     Private Sub FillCompo()
-        Dim dt As New DataTable
+        Dim dt As DataTable
         ' The same placeholder item, with value "0", heads all three lists.
         Dim nulitem As New ListItem("--Select --", "0")
         'Lab technician
