@@ -206,23 +206,23 @@ Partial Class LabResult_NormalValueResultEntry
 
 #End Region
 
-#Region "Dare Conversion Function  - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -"
+#Region "Date Conversion Function  - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -"
     ''' <summary>
     ''' Formats a database date for display. DBNull gives an empty string, and any other value must
     ''' be a DateTime or CType throws.
     ''' </summary>
     Protected Function DateConversion(ByVal CToDate As Object) As String
 
-        Dim DateTime As String
+        Dim formattedDate As String
         If IsDBNull(CToDate) Then
-            DateTime = ""
+            formattedDate = ""
         Else
             ' This uses a 12-hour clock and the invariant culture, so 14:05:09 prints as 02:05:09
             ' PM whatever the server culture is.
-            DateTime = CType(CToDate, DateTime).ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
+            formattedDate = CType(CToDate, DateTime).ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
         End If
 
-        Return DateTime
+        Return formattedDate
 
     End Function
 

@@ -57,20 +57,20 @@ Partial Class LabResult_NormalValueResultEntry
         Try
             If e.Row.RowType <> DataControlRowType.Header And e.Row.RowType <> DataControlRowType.Footer Then
                 If CType(e.Row.FindControl("hidRepType"), HtmlInputHidden).Value.Trim() = "X" Then
-                    Dim dsFixedhead As DataTable
-                    dsFixedhead = _labBLL.GetFixedHeadValues(CType(e.Row.FindControl("hidTestCode"), HtmlInputHidden).Value.Trim())
-                    Dim i As New System.Web.UI.WebControls.ListItem("", "")
-                    CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).DataSource = dsFixedhead
+                    Dim dtFixedhead As DataTable
+                    dtFixedhead = _labBLL.GetFixedHeadValues(CType(e.Row.FindControl("hidTestCode"), HtmlInputHidden).Value.Trim())
+                    Dim blankItem As New System.Web.UI.WebControls.ListItem("", "")
+                    CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).DataSource = dtFixedhead
                     CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).DataTextField = "NVL_DESC"
                     CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).DataValueField = "NVL_DESC"
                     CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).DataBind()
                     ' The blank first item is inserted after DataBind because binding an
                     ' HtmlSelect replaces its items. It lets the row show no fixed answer.
-                    CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).Items.Insert(0, i)
+                    CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).Items.Insert(0, blankItem)
                     ' The first row flagged NRC_DEFAULT='Y' becomes the preselected answer.
                     ' changeDDl is then queued for the client with that dropdown's id.
-                    If dsFixedhead.Select("NRC_DEFAULT='Y'").Count > 0 Then
-                        CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).Value = dsFixedhead.Select("NRC_DEFAULT='Y'")(0)("NVL_DESC")
+                    If dtFixedhead.Select("NRC_DEFAULT='Y'").Count > 0 Then
+                        CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).Value = dtFixedhead.Select("NRC_DEFAULT='Y'")(0)("NVL_DESC")
                         Dim itClientId As String = CType(e.Row.FindControl("cmbFixedHeadResult"), HtmlSelect).ClientID
 
                         _genFn.RunScript(Me, "changeDDl(" + itClientId + ");", True)
@@ -277,12 +277,12 @@ Partial Class LabResult_NormalValueResultEntry
         Dim genFn As New GenFunction
         Try
             Dim bmcslno As String = Request("BmcSlno")
-            Dim dtFixed As DataTable = New MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"), HttpContext.Current.Session("UserCode"), HttpContext.Current.Session("UserName"), "LR", "S", "")
+            Dim dtRights As DataTable = New MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"), HttpContext.Current.Session("UserCode"), HttpContext.Current.Session("UserName"), "LR", "S", "")
             Dim iContainAllowhiddenResult As Integer = 0
 
             ' Holding the ALLOW_TO_VIEW_HIDDEN_RESU menu entry lets hidden-parameter results into
             ' the preview.
-            iContainAllowhiddenResult = dtFixed.Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
+            iContainAllowhiddenResult = dtRights.Select("CMENU_UNIQUEID='ALLOW_TO_VIEW_HIDDEN_RESU'").Count
             Dim dtPreview As New DataTable
             dtPreview.Columns.Add("BmcSlno")
             dtPreview.Columns.Add("BmcCnt")

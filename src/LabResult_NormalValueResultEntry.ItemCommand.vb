@@ -231,11 +231,11 @@ Partial Class LabResult_NormalValueResultEntry
             Dim strtechnicianCode As String
             strtechnicianCode = ""
             If DirectCast(rows.FindControl("hidLabTecCode"), HtmlInputHidden).Value.Trim = "" Then
-                Dim dtLabTechnicain As DataTable
-                dtLabTechnicain = _labBLL.GetDefaultLabTechnician(Session("UserCode"))
+                Dim dtLabTechnician As DataTable
+                dtLabTechnician = _labBLL.GetDefaultLabTechnician(Session("UserCode"))
 
-                If dtLabTechnicain.Rows.Count > 0 Then
-                    strtechnicianCode = dtLabTechnicain.Rows(0)("LT_CODE")
+                If dtLabTechnician.Rows.Count > 0 Then
+                    strtechnicianCode = dtLabTechnician.Rows(0)("LT_CODE")
                 End If
             Else
                 strtechnicianCode = DirectCast(rows.FindControl("hidLabTecCode"), HtmlInputHidden).Value.Trim
@@ -482,7 +482,7 @@ Partial Class LabResult_NormalValueResultEntry
                 End If
             End If
 
-            FillNormlValueRange(hidPdCodetest.Value.Trim, DirectCast(rows.FindControl("hidRepType"), HtmlInputHidden).Value)
+            FillNormalValueRange(hidPdCodetest.Value.Trim, DirectCast(rows.FindControl("hidRepType"), HtmlInputHidden).Value)
             FillPreviousResults(hidPdCodetest.Value.Trim, DivPtId.InnerText)
 
             hidDfltPanicFrm.Value = lblPanicFrm.InnerText.Trim
@@ -531,10 +531,10 @@ Partial Class LabResult_NormalValueResultEntry
                 chkAbnormal.Checked = False
             End If
 
-            Dim interpGroup As String
-            interpGroup = Trim(DirectCast(rows.FindControl("hidItemInterpretationData"), HtmlTextArea).Attributes("text"))
+            Dim itemInterpretation As String
+            itemInterpretation = Trim(DirectCast(rows.FindControl("hidItemInterpretationData"), HtmlTextArea).Attributes("text"))
 
-            If Len(interpGroup) = 0 Or ckInterpretation.Text.Trim.Length < 0 Then
+            If Len(itemInterpretation) = 0 Or ckInterpretation.Text.Trim.Length < 0 Then
 
                 Dim dtInterpretation As DataTable
 
@@ -550,7 +550,7 @@ Partial Class LabResult_NormalValueResultEntry
                     End If
                 End If
             Else
-                ckInterpretation.Text = interpGroup
+                ckInterpretation.Text = itemInterpretation
             End If
 
         Catch ex As Exception

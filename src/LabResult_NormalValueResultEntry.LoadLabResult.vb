@@ -43,17 +43,17 @@ Partial Public Class LabResult_NormalValueResultEntry
             strPDCode = Request("PdCode")
             Dim strWhere As String = ""
             Dim DefaultAllPrint As Integer = 0
-            Dim themeInApplication As String =
+            Dim defaultAllPrintSetting As String =
           System.Configuration.ConfigurationManager.AppSettings("DefaultAllInLabResultPrint")
-            If Not IsNothing(themeInApplication) Then
-                DefaultAllPrint = CInt(themeInApplication)
+            If Not IsNothing(defaultAllPrintSetting) Then
+                DefaultAllPrint = CInt(defaultAllPrintSetting)
             End If
             Dim objBO As LABParameterSettingDTO = _labBLL.GetLabParameter(CType(Session("HoCode"), String),
                                             CType(Session("LbCode"), String))
             strWhere = " and nvl(TESTRESULT.tsc_checked,'N') <> 'Y'"
             If Not IsNothing(Request("Edit")) Then
                 If DefaultAllPrint = 0 Then
-                    If CType(objBO.AllowMechineResltForEntryUser, String) = "Y" Then
+                    If objBO.AllowMachineResultForEntryUser = "Y" Then
                         strWhere = strWhere +
                          "         AND (nvl(testresult.TSC_ENTERED,'N') = 'Y' OR (pdc_viewinchecking = 'Y' " +
                          " and nvl(pdc_formula,'N')<>'N')) "
@@ -72,7 +72,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                     End If
                 End If
             Else
-                If CType(objBO.AllowMechineResltForEntryUser, String) = "Y" Then
+                If objBO.AllowMachineResultForEntryUser = "Y" Then
                     If CType(objBO.OutsideResultEntry, String) = "Y" Then
                         strWhere = strWhere +
                                " and ((NVL(TESTRESULT.TSC_ENTERED,   'N') in ('N','J')) Or (NVL(TESTRESULT.TSC_TESTOUTSIDE,'N')='Y' AND NVL(TESTRESULT.TSC_ENTERED,'N') = 'Y'))  "
@@ -134,12 +134,12 @@ Partial Public Class LabResult_NormalValueResultEntry
                             DivpatType.InnerText = "OP"
                     End Select
                 End If
-                Dim strPatEduInfo As String = ""
+                Dim strPatientName As String = ""
                 txtGrpRemarks.Value = IIf(Not IsDBNull(dtbResult.Rows(0).Item("TSC_TESTGROUPREMARK")),
                                                dtbResult.Rows(0).Item("TSC_TESTGROUPREMARK"), "")
                 DivBillNo.InnerText = IIf(Not IsDBNull(dtbResult.Rows(0).Item("BM_NO")),
                                            dtbResult.Rows(0).Item("BM_NO"), "")
-                strPatEduInfo = Replace(IIf(Not IsDBNull(dtbResult.Rows(0).Item("Sac_Alias")),
+                strPatientName = Replace(IIf(Not IsDBNull(dtbResult.Rows(0).Item("Sac_Alias")),
                                                 dtbResult.Rows(0).Item("Sac_Alias"), "") & ". " &
                                             IIf(Not IsDBNull(dtbResult.Rows(0).Item("PTC_NAME")),
                                                 dtbResult.Rows(0).Item("PTC_NAME"), ""), "..", ".")
@@ -213,7 +213,7 @@ Partial Public Class LabResult_NormalValueResultEntry
                         PatientAlignedAge = PatientAlignedAge + dtbResult.Rows(0).Item("PTN_dAYAGE").ToString.Trim + "D"
                     End If
                 End If
-                DivPtName.InnerText = strPatEduInfo
+                DivPtName.InnerText = strPatientName
                 DivPtAge.InnerText = strSex & "/" & PatientAlignedAge
                 hidSex.Value = IIf(Not IsDBNull(dtbResult.Rows(0).Item("PTC_SEX")),
                                           dtbResult.Rows(0).Item("PTC_SEX"), "")

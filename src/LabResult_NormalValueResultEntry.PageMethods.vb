@@ -17,7 +17,7 @@ Partial Public Class LabResult_NormalValueResultEntry
 
 
         Try
-            Dim dtCategory As DataTable
+            Dim dtRemarks As DataTable
             Dim remarks As String = ""
             Dim bmcslno As String
             Dim pdcode As String
@@ -27,14 +27,14 @@ Partial Public Class LabResult_NormalValueResultEntry
             pdcode = paramData.Item("pdcode")
 
 
-            dtCategory = (New LabResultBLL).GetProcedureremarks(bmcslno, ptid, pdcode)
-            If dtCategory.Rows.Count > 0 Then
-                Dim patient As String = dtCategory.Rows(0).Item("PATIENT").ToString()
+            dtRemarks = (New LabResultBLL).GetProcedureremarks(bmcslno, ptid, pdcode)
+            If dtRemarks.Rows.Count > 0 Then
+                Dim patient As String = dtRemarks.Rows(0).Item("PATIENT").ToString()
                 ' Test name and remarks are converted to proper case, but the patient value is
                 ' returned as stored.
-                Dim test As String = StrConv(dtCategory.Rows(0).Item("TEST").ToString(), VbStrConv.ProperCase)
-                If Not IsDBNull(dtCategory.Rows(0).Item("REMARKS")) Then
-                    remarks = StrConv(dtCategory.Rows(0).Item("REMARKS").ToString(), VbStrConv.ProperCase)
+                Dim test As String = StrConv(dtRemarks.Rows(0).Item("TEST").ToString(), VbStrConv.ProperCase)
+                If Not IsDBNull(dtRemarks.Rows(0).Item("REMARKS")) Then
+                    remarks = StrConv(dtRemarks.Rows(0).Item("REMARKS").ToString(), VbStrConv.ProperCase)
                 Else
                     remarks = ""
                 End If
@@ -69,16 +69,16 @@ Partial Public Class LabResult_NormalValueResultEntry
     Public Shared Function LoadPanicNorm(ByVal paramData As Dictionary(Of [String], [String])) As String
         Dim bllobj As LabResultBLL = New LabResultBLL()
 
-        Dim dtName As DataTable
+        Dim dtStatus As DataTable
         Try
             Dim pdcodes As String = paramData.Item("pdcodes")
             Dim selectedVal As String = paramData.Item("selectedVal")
             Dim Flag As String = ""
 
-            dtName = bllobj.LoadPanicNormVal(pdcodes, selectedVal)
+            dtStatus = bllobj.LoadPanicNormVal(pdcodes, selectedVal)
             ' When no row matches, an empty flag is returned rather than a status code.
-            If dtName.Rows.Count > 0 Then
-                Flag = dtName.Rows(0).Item("NRC_ABPANSTATUS").ToString()
+            If dtStatus.Rows.Count > 0 Then
+                Flag = dtStatus.Rows(0).Item("NRC_ABPANSTATUS").ToString()
 
             End If
             Return Flag
@@ -93,7 +93,7 @@ Partial Public Class LabResult_NormalValueResultEntry
     <WebMethod()> _
     Public Shared Function GetImmuRsltStatus(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim bllobj As New LabResultBLL
-        Dim dtName As New DataTable
+        Dim dtStatus As New DataTable
         Try
             Dim PanicAbnorm As String = "N"
             Dim Gender As String = "G"
@@ -105,12 +105,12 @@ Partial Public Class LabResult_NormalValueResultEntry
             ' With an empty result no lookup runs, so the table stays empty and the status stays
             ' "N".
             If Not paramData.Item("reslt") = "" Then
-                dtName = bllobj.GetImmunologyNormValue(paramData.Item("reslt"), paramData.Item("pdcodes"), Gender, paramData.Item("bmcslno"), paramData.Item("bmccnt"))
+                dtStatus = bllobj.GetImmunologyNormValue(paramData.Item("reslt"), paramData.Item("pdcodes"), Gender, paramData.Item("bmcslno"), paramData.Item("bmccnt"))
             End If
 
             ' Only the first row's status is used when several ranges match.
-            If dtName.Rows.Count > 0 Then
-                PanicAbnorm = dtName.Rows(0).Item("NRC_ABPANSTATUS").ToString()
+            If dtStatus.Rows.Count > 0 Then
+                PanicAbnorm = dtStatus.Rows(0).Item("NRC_ABPANSTATUS").ToString()
 
             End If
             Dim dicResult As New Dictionary(Of String, String)

@@ -140,7 +140,7 @@ Partial Class LabResult_NormalValueResultEntry
 
 #Region "Fill NormalValue Range"
 
-    Private Sub FillNormlValueRange(ByVal PD_CODE As String, ByVal Type As Char)
+    Private Sub FillNormalValueRange(ByVal PD_CODE As String, ByVal Type As Char)
 
         Dim Ds As New DataTable
         Dim _HtmlTable As String = ""

@@ -29,7 +29,7 @@ Partial Public Class LabResult_NormalValueResultEntry
             ' Invariant culture keeps the separators and the AM/PM marker fixed whatever the
             ' server culture is; a time of 14:05:09 is shown as "02:05:09 PM".
             txtEnteredDate.Value = System.DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
-            FillCompo()
+            FillCombos()
             LoadLabResult()
             ' This has to run after LoadLabResult, because the grid has no rows until then. Only
             ' the first row whose test code matches TestPdCode gets focus, since Exit Sub stops
@@ -84,7 +84,7 @@ Partial Public Class LabResult_NormalValueResultEntry
         End Select
     End Sub
 
-    Private Sub FillCompo()
+    Private Sub FillCombos()
         Dim dt As DataTable
         ' The same placeholder item, with value "0", heads all three lists.
         Dim nulitem As New ListItem("--Select --", "0")

@@ -5,7 +5,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         Public Property ShwPanicAlert As String = "N"
         Public Property WorkListRequired As String = "N"
         Public Property SCRequired As String = "Y"
-        Public Property AllowMechineResltForEntryUser As String = "N"
+        Public Property AllowMachineResultForEntryUser As String = "N"
         Public Property OutsideResultEntry As String = "N"
         Public Property ShowInterpretation As String = "N"
         Public Property AgeRequired As String = "Y"

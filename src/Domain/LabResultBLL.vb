@@ -18,7 +18,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 dto.ShwPanicAlert = row("lpc_shwpanicalert")
                 dto.WorkListRequired = row("lpc_worklistrequired")
                 dto.SCRequired = row("lpc_screquired")
-                dto.AllowMechineResltForEntryUser = row("lpc_allowmachineresult")
+                dto.AllowMachineResultForEntryUser = row("lpc_allowmachineresult")
                 dto.OutsideResultEntry = row("lpc_outsideresultentry")
                 dto.ShowInterpretation = row("lpc_showinterpretation")
                 dto.AgeRequired = row("lpc_agerequired")
