@@ -196,7 +196,9 @@ Partial Public Class LabResult_NormalValueResultEntry
                     .BMC_SLNO = CType(grv.FindControl("hidBillSlno"), HtmlInputHidden).Value.Trim
                     .TSC_RESULTSYMBOL = CType(grv.FindControl("hidResultSymbol"), HtmlInputHidden).Value.Trim
 
-                    If IIf(CType(grv.FindControl("HidFormula"), HtmlInputHidden).Value.Trim = "", "N", "Y") = "N" And CType(grv.FindControl("txtResult"), HtmlInputText).Value.Trim.Length > 0 Then
+                    ' A fixed-head row's hidden txtResult carries its dropdown answer, which is saved
+                    ' without a technician, as it always was.
+                    If IIf(CType(grv.FindControl("HidFormula"), HtmlInputHidden).Value.Trim = "", "N", "Y") = "N" And CType(grv.FindControl("txtResult"), HtmlInputText).Value.Trim.Length > 0 And CType(grv.FindControl("hidRepType"), HtmlInputHidden).Value.Trim <> "X" Then
 
                         If CType(grv.FindControl("hidLabTecCode"), HtmlInputHidden).Value.Trim.Length <= 0 Then
                             _genFunction.RunScript(Me, "ShowError('Warning','Lab technician not selected ! ');", True)

@@ -321,6 +321,11 @@ Partial Class LabResult_NormalValueResultEntry
                     ' textbox value. If the type is neither "N" nor "C", both stay empty.
                     drowdt("TSN_RESULT") = IIf(CType(oRow.FindControl("hidNormType"), HtmlInputHidden).Value.Trim = "N", CType(oRow.FindControl("txtResult"), HtmlInputText).Value.Trim, "")
                     drowdt("TSC_RESULT") = IIf(CType(oRow.FindControl("hidNormType"), HtmlInputHidden).Value.Trim = "C", CType(oRow.FindControl("txtResult"), HtmlInputText).Value.Trim, "")
+                    ' A fixed-head row's text box is hidden and posts nothing, so its answer comes
+                    ' from its dropdown and value box, as the save builds it.
+                    If CType(oRow.FindControl("hidRepType"), HtmlInputHidden).Value.Trim = "X" And CType(oRow.FindControl("cmbFixedHeadResult"), HtmlSelect).Value.Trim <> "" Then
+                        drowdt("TSC_RESULT") = CType(oRow.FindControl("cmbFixedHeadResult"), HtmlSelect).Value.Trim & IIf(CType(oRow.FindControl("txtFixedheadValue"), HtmlInputText).Value.Trim.Length > 0, "~" & CType(oRow.FindControl("txtFixedheadValue"), HtmlInputText).Value.Trim, "")
+                    End If
                     drowdt("TSC_UNITS") = (CType(oRow.FindControl("lblUnit"), Label).Text)
                     drowdt("BMC_CNT") = (CType(oRow.FindControl("hidBillNo"), HtmlInputHidden).Value.Trim)
                     drowdt("bmc_slno") = (CType(oRow.FindControl("hidBillSlno"), HtmlInputHidden).Value.Trim)

@@ -81,7 +81,8 @@ Public Class JobTests
     <Fact>
     Public Sub SavingWritesTheResults()
         Dim page As String = site.PickRow(site.Open(), 0)
-        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1", "hidInterPRemark", "Repeat after fasting"))
+        page = site.Click(page, "btnResultAdd", "Update Result[F2]", Site.Changes("txtresultEdit", "95", "cmblabTechnician", "T1", "hidInterPRemark", "Repeat after fasting", "grdResult$ctl04$cmbFixedHeadResult", "Red", "grdResult$ctl04$hidPanic", "Y"))
+        Assert.Equal("Red", RowValue(page, 2, "cmbFixedHeadResult"))
         page = site.Click(page, "BtnTempSaveButton", changes:=Site.Changes("grdResult$ctl02$hidPanicInfoTime", "15/12/2026 08:15:00 PM", "grdResult$ctl02$hidPanicInfoDetails", "Dr. Joseph"))
         Assert.Contains("Info: Data saved successfully", Site.Messages(page))
         Dim row As DataRow = Site.Query("select tsn_result, tsc_entered, lt_code, tsd_panicinfodate, tsc_panictowhom, tsc_interpretation from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'GLU'").Rows(0)
@@ -91,6 +92,9 @@ Public Class JobTests
         Assert.Equal(New Date(2026, 12, 15, 20, 15, 0), row("tsd_panicinfodate"))
         Assert.Equal("Dr. Joseph", row("tsc_panictowhom"))
         Assert.Equal("Repeat after fasting", row("tsc_interpretation"))
+        Dim answer As DataRow = Site.Query("select tsc_result, tsc_panic from testresult where bmc_slno = 'B1' and tsc_pdcodesub = 'URC'").Rows(0)
+        Assert.Equal("Red", answer("tsc_result"))
+        Assert.Equal("Y", answer("tsc_panic"))
     End Sub
 
     <Fact>
